@@ -1,0 +1,49 @@
+#Region "Imports"
+
+Option Strict On
+
+Imports System.Drawing.Drawing2D
+Imports System.Drawing.Imaging
+
+
+#End Region
+
+Public Class MailBackGround
+    Dim rect As RectangleF
+    Dim angle As Single
+    Dim img As Bitmap
+    Dim destinationPoints() As PointF
+    Dim frontForm As MailFront
+
+    Private Sub MailBackGround_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        frontForm.isActiveate = True
+
+    End Sub
+
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim bm2 As New Bitmap(1214, 874)
+        Dim g As Graphics
+        g = Graphics.FromImage(bm2)
+        Dim newPoint(2) As PointF
+        For i = 0 To 1
+            newPoint(i) = destinationPoints(i)
+        Next
+
+        newPoint(2) = destinationPoints(3)
+
+        g.InterpolationMode = InterpolationMode.High
+
+        g.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
+        g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        g.DrawImage(img, newPoint)
+        Me.BackgroundImage = bm2
+        Me.Visible = False
+        g.Dispose()
+        img.Dispose()
+    End Sub
+
+
+    Private Sub MailBackGround_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Move
+
+    End Sub
+End Class
