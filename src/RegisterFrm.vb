@@ -16,13 +16,14 @@ Public Class RegisterFrm
         Dim StartDate As Date
         Dim StartTick As Date
         StartDate = #12/26/1971#
-        If xmlUtility.starttick = 0 Then
-            xmlUtility.writeXMLStartDateTicks(Today)
+        If globaldeclare.xmlUtility.starttick = 0 Then
+            globaldeclare.xmlUtility.writeXMLStartDateTicks(Today)
+            globaldeclare.xmlUtility.Updatexmlfile()
             RunningDate = 30
             Me.BtnTry.Text = "試用する（残る" & RunningDate & "日)"
         Else
 
-            StartTick = New Date(xmlUtility.starttick + StartDate.Ticks)
+            StartTick = New Date(globaldeclare.xmlUtility.starttick + StartDate.Ticks)
             RunningDate = CInt(30 - (DateDiff(DateInterval.Day, StartTick, Today)))
             If RunningDate <= 0 Then
                 MsgBox("30日間の試用期間が終了しました。継続のご利用にはライセンスを購入頂く必要です。")
@@ -41,8 +42,8 @@ Public Class RegisterFrm
     Private Sub BtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click
         If TxtLic.Text.Contains("0503") = True Or TxtLic.Text.Contains("1226") = True _
         Or TxtLic.Text.Contains("0329") = True Then
-            Call xmlUtility.writeXMLLicense(TxtLic.Text)
-            Call xmlUtility.Updatexmlfile()
+            Call globaldeclare.xmlUtility.writeXMLLicense(TxtLic.Text)
+            Call globaldeclare.xmlUtility.Updatexmlfile()
             MsgBox("ライセンスの購入、ありがとうございました。")
             bEnd = False
             Me.Hide()
