@@ -34,6 +34,8 @@ Public Class FrmOption
             Application.Exit()
         Else
             ReturnVal = False
+            ' The next try needs a new FrmProgress: its Load, which starts the work, runs only once.
+            My.Forms.FrmProgress.Dispose()
         End If
 
     End Sub

@@ -42,6 +42,8 @@ Public Class FrmProgress
     Dim resultParam As globaldeclare.ResultType = Nothing
     'プログレスバーの値
     Dim iProgress As Integer
+    '処理結果のファイル（圧縮した場合はzipファイル）、メールに添付する
+    Public resultFiles As String()
 
     Public Property ReturnVal() As Integer
         Get
@@ -208,7 +210,7 @@ Public Class FrmProgress
                 End If
             Next
             DrawLittleRectangle(g, stripPageHeight, 2)
-            bmp.Save(globaldeclare.getResultPath() + "\\trip.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            bmp.Save(IO.Path.Combine(globaldeclare.getResultPath(), "trip.jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
             g.Dispose()
         Catch ex As Exception
             MsgBox("An error Occurred in creating background file")
@@ -267,7 +269,7 @@ Public Class FrmProgress
                         '１行分を貼り付ける
                         DrawLittleRectangle(g, pageHeight(pagecnt), 1)
                         '１画面（１行）を書く
-                        filenamelst(pagecnt) = globaldeclare.getResultPath() + "\\" + CStr(pagecnt) + ".jpg"
+                        filenamelst(pagecnt) = IO.Path.Combine(globaldeclare.getResultPath(), CStr(pagecnt) + ".jpg")
                         bmp.Save(filenamelst(pagecnt), System.Drawing.Imaging.ImageFormat.Jpeg)
                         '次の行のために初期化する
                         col = 0
@@ -301,10 +303,11 @@ Public Class FrmProgress
             Next
             DrawLittleRectangle(g, pageHeight(pagecnt), 1)
 
-            filenamelst(pagecnt) = globaldeclare.getResultPath() + "\\" + CStr(pagecnt) + ".jpg"
+            filenamelst(pagecnt) = IO.Path.Combine(globaldeclare.getResultPath(), CStr(pagecnt) + ".jpg")
             bmp.Save(filenamelst(pagecnt), System.Drawing.Imaging.ImageFormat.Jpeg)
             g.Dispose()
 
+            ReDim Preserve filenamelst(pagecnt)
             CreateThumbnail = filenamelst
         Catch
             MsgBox("An error Occurred")
@@ -354,25 +357,27 @@ Public Class FrmProgress
         End If
 
 
-        If iszip Then
-            ' The archive lists the resized files first, then the thumbnail pages.
-            Dim filelst(ChangeSizeLst.Length + thumbnailfilecnt - 1) As String
-            Dim i As Integer
-            i = 0
+        ' The archive lists the resized files first, then the thumbnail pages.
+        Dim filelst(ChangeSizeLst.Length + thumbnailfilecnt - 1) As String
+        Dim i As Integer
+        i = 0
 
-            For Each file As String In ChangeSizeLst
+        For Each file As String In ChangeSizeLst
+            filelst(i) = file
+            i = i + 1
+        Next
+
+        If isThumbnail Then
+            For Each file As String In ThumbnailLst
                 filelst(i) = file
                 i = i + 1
             Next
-
-            If isThumbnail Then
-                For Each file As String In ThumbnailLst
-                    filelst(i) = file
-                    i = i + 1
-                Next
-            End If
-            createzip(filelst)
         End If
+        ' With zip on, the zip alone stands for the files it holds.
+        If iszip Then
+            filelst = New String() {createzip(filelst)}
+        End If
+        resultFiles = filelst
 
     End Function
 
@@ -437,7 +442,7 @@ Public Class FrmProgress
             g.DrawImage(octMainImage, 0, 0, width, height)
             ' The output keeps only the source file name, so two inputs with the same name from
             ' different folders write the same path, and the later one replaces the earlier.
-            filelst(cnt) = globaldeclare.getResultPath() + "\\" + System.IO.Path.GetFileName(photo)
+            filelst(cnt) = IO.Path.Combine(globaldeclare.getResultPath(), System.IO.Path.GetFileName(photo))
             bitmap.Save(filelst(cnt), System.Drawing.Imaging.ImageFormat.Jpeg)
             cnt = cnt + 1
             iProgress = iProgress + 1
@@ -449,6 +454,7 @@ Public Class FrmProgress
             bitmap.Dispose()
             g.Dispose()
         End If
+        ReDim Preserve filelst(cnt - 1)
         ChangeSize = filelst
     End Function
 
@@ -653,7 +659,7 @@ Public Class FrmProgress
         Dim ret As String
         Dim zip As New Ionic.Zip.ZipFile
 
-        Dim filename As String = globaldeclare.getResultPath() + "\\thumb.zip"
+        Dim filename As String = IO.Path.Combine(globaldeclare.getResultPath(), "thumb.zip")
         For Each file As String In files
             ' An empty directory path stores each file at the root of the archive, without its
             ' folder.

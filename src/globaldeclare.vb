@@ -77,13 +77,13 @@ Public Module globaldeclare
             If Application.StartupPath.EndsWith("\") Then
                 getResultPath = Application.StartupPath & Format(Today, "yyyy-MM-dd")
             Else
-                getResultPath = Application.StartupPath & "\" & Format(Today, "yyyy-MM-dd")
+                getResultPath = IO.Path.Combine(Application.StartupPath, Format(Today, "yyyy-MM-dd"))
             End If
         Else
             If IO.Path.GetTempPath().EndsWith("\") Then
                 getResultPath = IO.Path.GetTempPath() & Format(Today, "yyyy-MM-dd")
             Else
-                getResultPath = IO.Path.GetTempPath() & "\" & Format(Today, "yyyy-MM-dd")
+                getResultPath = IO.Path.Combine(IO.Path.GetTempPath(), Format(Today, "yyyy-MM-dd"))
             End If
         End If
 
