@@ -15,6 +15,21 @@ Public Class MailBackGround
     Dim destinationPoints() As PointF
     Dim frontForm As MailFront
 
+    Public Sub New(ByVal bmp As Bitmap, ByVal rc As RectangleF, ByVal degree As Single, ByVal front As MailFront)
+        InitializeComponent()
+        img = bmp
+        rect = rc
+        angle = degree
+        frontForm = front
+        ' The corners of rect turned by angle around its center: 0 upper left, 1 upper right,
+        ' 2 lower right, 3 lower left.
+        destinationPoints = New PointF() {rect.Location, New PointF(rect.Right, rect.Top), _
+                                          New PointF(rect.Right, rect.Bottom), New PointF(rect.Left, rect.Bottom)}
+        Dim turn As New Matrix()
+        turn.RotateAt(angle, New PointF(rect.X + rect.Width / 2, rect.Y + rect.Height / 2))
+        turn.TransformPoints(destinationPoints)
+    End Sub
+
     Private Sub MailBackGround_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         frontForm.isActiveate = True
 
