@@ -8,8 +8,8 @@ Public Class XMLUtility
     Dim xmlDoc As XmlDocument = New XmlDocument()
     Private m_mymail As String
     Private m_password As String
-    Private m_tomail As List(Of String) = Nothing
-    Private m_ccmail As List(Of String) = Nothing
+    Private m_tomail As List(Of String) = New List(Of String)
+    Private m_ccmail As List(Of String) = New List(Of String)
     Private m_smtpserverlist As List(Of smtpserver) = Nothing
     Private m_license As String
     Private m_lastselectedIndex As Integer
@@ -48,7 +48,9 @@ Public Class XMLUtility
     End Sub
     Public Sub writeXMLPassword(ByVal password As String)
         If Not password.Equals(m_password) Then
-            xmlDoc.SelectSingleNode("/SameSize/mypassword").InnerText = password
+            ' The password is kept protected for this user, not in plain text.
+            xmlDoc.SelectSingleNode("/SameSize/mypassword").InnerText = Convert.ToBase64String(Security.Cryptography.ProtectedData.Protect( _
+                Text.Encoding.UTF8.GetBytes(password), Nothing, Security.Cryptography.DataProtectionScope.CurrentUser))
             m_dirty = True
         End If
        
@@ -63,7 +65,7 @@ Public Class XMLUtility
         Dim mailnodeList As XmlNodeList
         If Not toMail.Equals(m_tomail) Then
             mailnodeList = xmlDoc.SelectNodes("/SameSize/tomail")
-            For Each node As Object In mailnodeList
+            For Each node As Object In mailnodeList.Cast(Of Object).ToArray()
                 xmlDoc.DocumentElement.RemoveChild(node)
             Next
             For Each str As String In toMail
@@ -80,7 +82,7 @@ Public Class XMLUtility
         Dim mailnodeList As XmlNodeList
         If Not ccMail.Equals(m_ccmail) Then
             mailnodeList = xmlDoc.SelectNodes("/SameSize/ccmail")
-            For Each node As Object In mailnodeList
+            For Each node As Object In mailnodeList.Cast(Of Object).ToArray()
                 xmlDoc.DocumentElement.RemoveChild(node)
             Next
             For Each str As String In ccMail
@@ -114,7 +116,7 @@ Public Class XMLUtility
         Dim mailnodeList As XmlNodeList
         If Not smtpserver.Equals(m_smtpserverlist) Then
             mailnodeList = xmlDoc.SelectNodes("/SameSize/server")
-            For Each node As Object In mailnodeList
+            For Each node As Object In mailnodeList.Cast(Of Object).ToArray()
                 xmlDoc.DocumentElement.RemoveChild(node)
             Next
             For Each sno As smtpserver In smtpserver
@@ -229,7 +231,13 @@ Public Class XMLUtility
         If mypasswordNode Is Nothing Then
             password = ""
         Else
-            password = mypasswordNode.InnerText
+            Try
+                password = Text.Encoding.UTF8.GetString(Security.Cryptography.ProtectedData.Unprotect( _
+                    Convert.FromBase64String(mypasswordNode.InnerText), Nothing, Security.Cryptography.DataProtectionScope.CurrentUser))
+            Catch ex As Exception
+                ' None saved yet, or saved in plain text before: it reads as it stands.
+                password = mypasswordNode.InnerText
+            End Try
         End If
         Dim selectedIndexNode As XmlNode = Nothing
         selectedIndexNode = xmlDoc.SelectSingleNode("/SameSize/selectedIndex")

@@ -60,6 +60,7 @@ Public Class MailTests
             If server IsNot Nothing AndAlso Not server.HasExited Then server.Kill()
         End Try
 
+        Assert.DoesNotContain("secret", IO.File.ReadAllText("samesize.xml"))
         ' The next start fills the form in from samesize.xml.
         globaldeclare.xmlUtility = New XMLUtility
         globaldeclare.xmlUtility.readXML()
@@ -72,5 +73,14 @@ Public Class MailTests
                                  End Sub)
         run.Run(Sub() Call New MailFront().ShowDialog())
         Assert.Equal({"me@example.com", "secret", "a@example.com;b@example.com", "c@example.com", "local", "127.0.0.1"}, kept)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsWithoutRecipientsGiveEmptyAddresses()
+        IO.File.WriteAllText("samesize.xml", "<SameSize><lic>None</lic><size>0</size></SameSize>")
+        Dim settings As New XMLUtility
+        settings.readXML()
+        Assert.Equal("", settings.friendsMail())
+        Assert.Equal("", settings.ccMail())
     End Sub
 End Class
