@@ -212,6 +212,7 @@ Public Class FrmProgress
             DrawLittleRectangle(g, stripPageHeight, 2)
             bmp.Save(IO.Path.Combine(globaldeclare.getResultPath(), "trip.jpg"), System.Drawing.Imaging.ImageFormat.Jpeg)
             g.Dispose()
+            bmp.Dispose()
         Catch ex As Exception
             MsgBox("An error Occurred in creating background file")
         End Try
@@ -283,7 +284,7 @@ Public Class FrmProgress
                         g = Graphics.FromImage(bmp)
 
                         '画面をクリアし、背景色で初期化する
-                        g.Clear(Color.DarkGray)
+                        g.Clear(Color.LightYellow)
                     End If
                 End If
 
@@ -306,6 +307,7 @@ Public Class FrmProgress
             filenamelst(pagecnt) = IO.Path.Combine(globaldeclare.getResultPath(), CStr(pagecnt) + ".jpg")
             bmp.Save(filenamelst(pagecnt), System.Drawing.Imaging.ImageFormat.Jpeg)
             g.Dispose()
+            bmp.Dispose()
 
             ReDim Preserve filenamelst(pagecnt)
             CreateThumbnail = filenamelst
@@ -440,6 +442,7 @@ Public Class FrmProgress
 
             '写真１を貼り付ける
             g.DrawImage(octMainImage, 0, 0, width, height)
+            octMainImage.Dispose()
             ' The output keeps only the source file name, so two inputs with the same name from
             ' different folders write the same path, and the later one replaces the earlier.
             filelst(cnt) = IO.Path.Combine(globaldeclare.getResultPath(), System.IO.Path.GetFileName(photo))
@@ -488,14 +491,16 @@ Public Class FrmProgress
         End If
 
         ' Maximum is counted in work units, not percent: one per resized photo, one more per photo
-        ' when zipping, plus the page count when thumbnails are made.
+        ' when zipping, one more per photo drawn on the thumbnail pages, and the page count when
+        ' the pages are zipped too.
         MyProgress1.Maximum = FrmSelectObject.ListBox1.Items.Count
         If iszip Then
             MyProgress1.Maximum = MyProgress1.Maximum + FrmSelectObject.ListBox1.Items.Count
         End If
         If isthumbnail Then
             CalculateLayout(FrmSelectObject.ListBox1.Items.Count)
-            MyProgress1.Maximum = MyProgress1.Maximum + totalPageCnt
+            MyProgress1.Maximum = MyProgress1.Maximum + FrmSelectObject.ListBox1.Items.Count
+            If iszip Then MyProgress1.Maximum = MyProgress1.Maximum + totalPageCnt
         End If
 
 
@@ -552,7 +557,10 @@ Public Class FrmProgress
         ' getResultMsg.
         Me.Hide()
         If e.Cancelled Then
-            ' -1 marks cancellation; otherwise the value is the number of files that loaded.
+            ' -1 marks cancellation or a failure; otherwise the value is the number of files that loaded.
+            ReturnVal = -1
+        ElseIf e.Error IsNot Nothing Then
+            MsgBox("処理中にエラーが発生しました。" & vbCrLf & e.Error.Message)
             ReturnVal = -1
         Else
             ReturnVal = resultParam.fileCnt - errorcnt
@@ -670,6 +678,7 @@ Public Class FrmProgress
         Next
 
         zip.Save(filename)
+        zip.Dispose()
         ret = filename
         Return ret
     End Function

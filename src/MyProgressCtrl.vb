@@ -47,7 +47,7 @@ Public Class MyProgressCtrl
     '*  Desc:   Returns the real amount of the bar
     Private Function getMeterRectangle() As Rectangle
         Dim result As Rectangle = Me.ClientRectangle
-        Dim percentage As Decimal = CDec((val - min) / (max - min))
+        Dim percentage As Decimal = If(max = min, 0, CDec((val - min) / (max - min)))
 
         result.Inflate(-Indent, -Indent)
         result.Width = Convert.ToInt32(result.Width * percentage)
@@ -62,11 +62,9 @@ Public Class MyProgressCtrl
             Return min
         End Get
         Set(ByVal value As Integer)
-            If value < 0 Then min = 0
-            If value > max Then
-                min = value
-                min = value
-            End If
+            If value < 0 Then value = 0
+            If value > max Then max = value
+            min = value
             If val < min Then val = min
         End Set
     End Property
@@ -143,7 +141,7 @@ Public Class MyProgressCtrl
 
         ' Don't draw rounded rectangle if width is smaller than 
         ' height.
-        If rect.Width <= rect.Height Then Exit Sub
+        If rect.Width <= rect.Height Then p.Dispose() : Exit Sub
         ' Shrink rectangle by half the pen width
         rect.Inflate(CInt(-penWidth / 2), CInt(-penWidth / 2))
 
@@ -171,6 +169,7 @@ Public Class MyProgressCtrl
         End If
         ' cleanup
         myPen.Dispose()
+        p.Dispose()
     End Sub
 #End Region
 
@@ -184,5 +183,10 @@ Public Class MyProgressCtrl
 
     Private Sub MyProgress_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+    End Sub
+
+    ' The bar is drawn again whenever the control is repainted, not only when Value is set.
+    Private Sub MyProgress_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
+        DrawMeter()
     End Sub
 End Class
