@@ -30,11 +30,10 @@ Public Class FrmBackReport
             ' Add the layered extended style (WS_EX_LAYERED) to this window.  
             Dim param As CreateParams = MyBase.CreateParams
 
-            ' Clearing 0x00800000 (WS_BORDER) and 0x00040000 (WS_THICKFRAME) removes the border
-            ' and the resize frame.
-            param.ExStyle = param.ExStyle Or &H80000
-            param.Style = param.Style And &HFF7FFFFF
-            param.Style = param.Style And &HFFFBFFFF
+            ' Clearing WS_BORDER and WS_THICKFRAME removes the border and the resize frame.
+            param.ExStyle = param.ExStyle Or WS_EX_LAYERED
+            param.Style = param.Style And Not WS_BORDER
+            param.Style = param.Style And Not WS_THICKFRAME
 
             Return param
         End Get
@@ -113,9 +112,8 @@ Public Class FrmBackReport
 
     Private Sub FrmBackReport_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown
         ReleaseCapture()
-        ' 0xA1 is WM_NCLBUTTONDOWN and 2 is HTCAPTION. Any client-area press drags the borderless
-        ' window like a title bar.
-        SendMessage(Me.Handle, &HA1, 2, 0)
+        ' Any client-area press drags the borderless window like a title bar.
+        SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HTCAPTION, 0)
 
     End Sub
 
@@ -150,10 +148,10 @@ Public Class FrmBackReport
         ' realigned.
         MyBase.WndProc(m)
 
-        If m.Msg = &H112 Then ' WM_SYSCOMMAND
+        If m.Msg = WM_SYSCOMMAND Then
             ' The low four bits of the wParam are used by the system, so they are masked off
             ' before comparing.
-            If (m.WParam.ToInt32() And &HFFF0) = &HF010 Then ' SC_MOVE
+            If (m.WParam.ToInt32() And SC_MASK) = SC_MOVE Then
                 MoveFront()
             End If
         End If

@@ -53,7 +53,7 @@ Public Class FrmOption
 
     Private Sub Label1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Label1.MouseDown
         ReleaseCapture()
-        Call SendMessage(Me.Handle, &HA1S, 2, 0)
+        Call SendMessage(Me.Handle, WM_NCLBUTTONDOWN, HTCAPTION, 0)
     End Sub
 
     Private Sub FrmOption_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
