@@ -664,7 +664,6 @@ Public Class FrmProgress
     End Sub
 
     Private Function createzip(ByVal files As String()) As String
-        Dim ret As String
         Dim zip As New Ionic.Zip.ZipFile
 
         Dim filename As String = IO.Path.Combine(globaldeclare.getResultPath(), "thumb.zip")
@@ -679,7 +678,6 @@ Public Class FrmProgress
 
         zip.Save(filename)
         zip.Dispose()
-        ret = filename
-        Return ret
+        Return filename
     End Function
 End Class

@@ -25,7 +25,6 @@ Public Class MyProgressCtrl
         'Use double buffering to reduce flickering
         Dim bmp As New Bitmap(wr.Width, wr.Height)
         Dim buf As Graphics = Graphics.FromImage(bmp)
-        Dim meterbrush As New SolidBrush(barColor)
         Dim meter As Rectangle = getMeterRectangle()
 
         drawRunner(buf, wr, False)
@@ -33,7 +32,6 @@ Public Class MyProgressCtrl
         'Output
         g.DrawImage(bmp, 0, 0)
         'Clean
-        meterbrush.Dispose()
         g.Dispose()
         bmp.Dispose()
         buf.Dispose()
@@ -85,7 +83,6 @@ Public Class MyProgressCtrl
             Return val
         End Get
         Set(ByVal value As Integer)
-            Dim oldvalue As Integer = val
             If value < min Then
                 val = min
             ElseIf value > max Then

@@ -101,7 +101,6 @@ Public Class XMLUtility
         xAttr.Value = aSmtpserver.servername
         sernode.Attributes.Append(xAttr)
         sernode.InnerText = aSmtpserver.IPaddress
-        Dim newnodeList As XmlNodeList = xmlDoc.SelectNodes("/SameSize")
         xmlDoc.DocumentElement.AppendChild(sernode)
 
         m_dirty = True
@@ -249,20 +248,13 @@ Public Class XMLUtility
         m_dirty = False
     End Sub
     Public Function friendsMail() As String
-        Dim mailidstring As String
-        mailidstring = String.Join(";", m_tomail.ToArray)
-        Return mailidstring
+        Return String.Join(";", m_tomail.ToArray)
     End Function
     Public Function ccMail() As String
-        Dim ccmailidstring As String
-        ccmailidstring = String.Join(";", m_ccmail.ToArray)
-        Return ccmailidstring
+        Return String.Join(";", m_ccmail.ToArray)
     End Function
     Public Function splitMails(ByVal ccMailString As String) As List(Of String)
-        Dim newstring = ccMailString
-        Dim stringarray() As String = newstring.Split(";")
-        Dim mylist As List(Of String) = stringarray.ToList
-        Return mylist
+        Return ccMailString.Split(";").ToList
     End Function
     Public Sub New()
         xmlDoc = New XmlDocument()
