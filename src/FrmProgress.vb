@@ -86,14 +86,14 @@ Public Class FrmProgress
 
 
     ''' <summary>
-    ''' Integer ceiling of a1 / a2, used to count thumbnail rows; a2 must not be zero. Example: 25
-    ''' photos at 6 per row give 25 \ 6 + 1 = 5 rows.
+    ''' Integer ceiling of dividend / divisor, used to count thumbnail rows; divisor must not be
+    ''' zero. Example: 25 photos at 6 per row give 25 \ 6 + 1 = 5 rows.
     ''' </summary>
-    Private Function Ceiling(ByVal a1, ByVal a2) As Integer
-        If a1 Mod a2 > 0 Then
-            Ceiling = a1 \ a2 + 1
+    Private Function Ceiling(ByVal dividend, ByVal divisor) As Integer
+        If dividend Mod divisor > 0 Then
+            Ceiling = dividend \ divisor + 1
         Else
-            Ceiling = a1 \ a2
+            Ceiling = dividend \ divisor
         End If
     End Function
 
@@ -392,7 +392,7 @@ Public Class FrmProgress
     Private Function ChangeSize(ByVal items) As String()
         Dim bitmap As Bitmap = Nothing
         Dim g As Graphics = Nothing
-        Dim octMainImage As System.Drawing.Image = Nothing
+        Dim sourceImage As System.Drawing.Image = Nothing
         Dim filelst(items.Count - 1) As String
         ' errorcnt is reset on each run, and RunWorkerCompleted and getResultMsg later subtract it
         ' from the file count.
@@ -408,7 +408,7 @@ Public Class FrmProgress
             '写真１を独特し
             Try
                 '写真１を独特し
-                octMainImage = Image.FromFile(CStr(photo))
+                sourceImage = Image.FromFile(CStr(photo))
             Catch ex As Exception
                 MsgBox("指定リストにファイル(" + CStr(photo) + ")の処理ができない、スキップします。")
                 errorcnt = errorcnt + 1
@@ -417,7 +417,7 @@ Public Class FrmProgress
 
             '新幅期と高さ(指定の大きさ（幅＝１０２４、高さ＝７６８）より小さくて、比率ほど変わる)計算
             Dim original As Size
-            original = octMainImage.Size
+            original = sourceImage.Size
             height = bitmapSizeHelper.calculateSize(original).Height
             width = bitmapSizeHelper.calculateSize(original).Width
 
@@ -441,8 +441,8 @@ Public Class FrmProgress
             End If
 
             '写真１を貼り付ける
-            g.DrawImage(octMainImage, 0, 0, width, height)
-            octMainImage.Dispose()
+            g.DrawImage(sourceImage, 0, 0, width, height)
+            sourceImage.Dispose()
             ' The output keeps only the source file name, so two inputs with the same name from
             ' different folders write the same path, and the later one replaces the earlier.
             filelst(cnt) = IO.Path.Combine(globaldeclare.getResultPath(), System.IO.Path.GetFileName(photo))
@@ -465,7 +465,7 @@ Public Class FrmProgress
     ''' 用紙サイズ変更実行中に、フォームのロード時間を避けられる
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub FrmResult_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmProgress_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim useSpecifiedSize As Boolean
         Dim iszip As Boolean
         ' All option values are read here on the UI thread before the worker starts. The worker

@@ -31,14 +31,14 @@ Public Class MailBackGround
     End Sub
 
     Private Sub MailBackGround_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        frontForm.isActiveate = True
+        frontForm.isActivate = True
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim bm2 As New Bitmap(1214, 874)
+    Private Sub MailBackGround_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim canvas As New Bitmap(1214, 874)
         Dim g As Graphics
-        g = Graphics.FromImage(bm2)
+        g = Graphics.FromImage(canvas)
         Dim newPoint(2) As PointF
         For i = 0 To 1
             newPoint(i) = destinationPoints(i)
@@ -51,7 +51,7 @@ Public Class MailBackGround
         g.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
         g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         g.DrawImage(img, newPoint)
-        Me.BackgroundImage = bm2
+        Me.BackgroundImage = canvas
         Me.Visible = False
         g.Dispose()
         img.Dispose()

@@ -1,5 +1,5 @@
 Public Class MailFront
-    Public isActiveate As Boolean = False
+    Public isActivate As Boolean = False
     Private mBack As MailBackGround = Nothing
 
     Private Sub MailFront_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -30,8 +30,8 @@ Public Class MailFront
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' The back window was activated: this form comes back to the front.
-        If isActiveate Then
-            isActiveate = False
+        If isActivate Then
+            isActivate = False
             Me.Activate()
         End If
     End Sub

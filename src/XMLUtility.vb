@@ -189,10 +189,10 @@ Public Class XMLUtility
         End If
         m_smtpserverlist = New List(Of smtpserver)
         For Each nNode In nodelist
-            Dim sernode As New smtpserver
-            sernode.servername = nNode.Attributes.GetNamedItem("name").Value
-            sernode.IPaddress = nNode.InnerText
-            m_smtpserverlist.Add(sernode)
+            Dim server As New smtpserver
+            server.servername = nNode.Attributes.GetNamedItem("name").Value
+            server.IPaddress = nNode.InnerText
+            m_smtpserverlist.Add(server)
         Next
         nodelist = Nothing
         nNode = Nothing
